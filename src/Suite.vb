@@ -1,0 +1,156 @@
+''' <summary>
+''' Borderless launcher window: each picture button swaps to its "_p" image while the pointer is
+''' over it and runs a bundled tool on click.
+''' </summary>
+Public Class Suite
+
+    ''' <summary>
+    ''' Reset from Application.StartupPath in every hover handler, so it never holds a stale value.
+    ''' </summary>
+    Dim apppath As String
+
+    ''' <summary>
+    ''' Runs on MouseEnter despite its name; the matching MouseUp handler runs on MouseLeave and
+    ''' restores the normal image.
+    ''' </summary>
+    Private Sub imgclose_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseEnter
+        apppath = Application.StartupPath
+        imgclose.ImageLocation = apppath & "\data\img\close_p.png"
+    End Sub
+
+    Private Sub imgclose_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseLeave
+        apppath = Application.StartupPath
+        imgclose.ImageLocation = apppath & "\data\img\close.png"
+    End Sub
+
+    Private Sub imgclose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.Click
+        ' Ends the whole application, not only this window.
+        Application.Exit()
+    End Sub
+
+    Private Sub imghelp_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseEnter
+        apppath = Application.StartupPath
+        imghelp.ImageLocation = apppath & "\data\img\help_p.png"
+    End Sub
+
+    Private Sub imghelp_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseLeave
+        apppath = Application.StartupPath
+        imghelp.ImageLocation = apppath & "\data\img\help.png"
+    End Sub
+
+    Private Sub imghelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.Click
+        ' Opens the help page with the default browser.
+        Process.Start("http://www.tools-site.example")
+    End Sub
+
+    Private Sub imgtunnel_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseEnter
+        apppath = Application.StartupPath
+        imgtunnel.ImageLocation = apppath & "\data\img\itunnel_p.png"
+    End Sub
+
+    Private Sub imgtunnel_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseLeave
+        apppath = Application.StartupPath
+        imgtunnel.ImageLocation = apppath & "\data\img\itunnel.png"
+    End Sub
+
+    Private Sub imgtunnel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.Click
+        Dim as_localsshserver, as_localsocks, localsshserver, localsocks, itunnel_launcher, iconnect_launcher As String
+
+        Dim as_apppath = Application.StartupPath
+
+        localsshserver = "\iTunnel\iTunnel.exe"
+        localsocks = "\iTunnel\Launcher.exe"
+
+        Dim plink_create_Localshhd_exe = "\Plink\plink.exe"
+        Dim plink_create_Localshhd_connect_exe = "\Plink\iConnect.exe"
+
+        itunnel_launcher = as_apppath + localsshserver
+        iconnect_launcher = as_apppath + localsocks
+
+        Dim plink_launcher = as_apppath + plink_create_Localshhd_exe
+        Dim plink_server_launcher = as_apppath + plink_create_Localshhd_connect_exe
+
+
+        ' Each argument string starts with a space because it is appended right after the quoted
+        ' executable path.
+        as_localsshserver = " 22 22"
+        as_localsocks = " -N -D 1080 root@127.0.0.1"
+
+
+        ' Dir returns an empty string when the file is missing, so all four bundled files must
+        ' exist or neither tool is started.
+        If Dir(itunnel_launcher, FileAttribute.Normal) = "" Or Dir(iconnect_launcher, FileAttribute.Normal) = "" Or Dir(plink_launcher, FileAttribute.Normal) = "" Or Dir(plink_server_launcher, FileAttribute.Normal) = "" Then
+            ' The file doesn't exist
+            MsgBox("File Necessari per Il Funzionamento di iPhone Tunnel non trovati! Reinstallare!", MsgBoxStyle.Critical, "Errore!")
+        Else
+            ' The file does exist
+            Shell("""" & itunnel_launcher & """" & as_localsshserver, AppWinStyle.Hide, True, 10)
+            ' Shell waits at most 10 ms per call, so iTunnel starts first and plink is launched
+            ' right after, not after iTunnel exits; plink then opens a SOCKS proxy on local port
+            ' 1080 with no remote command (-N).
+            Shell("""" & plink_launcher & """" & as_localsocks, AppWinStyle.NormalFocus, True, 10)
+
+        End If
+    End Sub
+
+    Private Sub imgwin_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseEnter
+        apppath = Application.StartupPath
+        imgwin.ImageLocation = apppath & "\data\img\winscp_p.png"
+    End Sub
+
+    Private Sub imgwin_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseLeave
+        apppath = Application.StartupPath
+        imgwin.ImageLocation = apppath & "\data\img\winscp.png"
+    End Sub
+
+    Private Sub imgwin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.Click
+        ' This local hides the field of the same name within this handler.
+        Dim apppath As String
+        Dim winsvpath As String
+        Dim winsv_request As String
+
+        apppath = Application.StartupPath
+        winsv_request = "\WinSCP\winscp.exe"
+
+        winsvpath = apppath & winsv_request
+
+        If Dir(winsvpath, FileAttribute.Normal) = "" Then
+            ' The file doesn't exist
+            MsgBox("File Necessari per Il Funzionamento di WinSCP non trovati! Reinstallare!", MsgBoxStyle.Critical, "Errore!")
+        Else
+            ' The file does exist
+            Process.Start(winsvpath)
+        End If
+    End Sub
+
+    Private Sub imgputty_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseEnter
+        apppath = Application.StartupPath
+        imgputty.ImageLocation = apppath & "\data\img\putty_p.png"
+    End Sub
+
+    Private Sub imgputty_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseLeave
+        apppath = Application.StartupPath
+        imgputty.ImageLocation = apppath & "\data\img\putty.png"
+    End Sub
+
+    Private Sub imgputty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.Click
+
+        Dim apppath As String
+        Dim puttypath As String
+        Dim putty_request As String
+
+        apppath = Application.StartupPath
+        putty_request = "\Putty\putty.exe"
+
+        puttypath = apppath & putty_request
+
+        If Dir(puttypath, FileAttribute.Normal) = "" Then
+            ' The file doesn't exist
+            MsgBox("File Necessari per Il Funzionamento di Putty non trovati! Reinstallare!", MsgBoxStyle.Critical, "Errore!")
+        Else
+            ' The file does exist
+            Process.Start(puttypath)
+        End If
+    End Sub
+
+End Class
