@@ -10,12 +10,12 @@ Public Class SuiteTests
     Private Shared Sub LayOutToolsBut(missing As String)
         File.Delete(Record)
         For Each tool In {"iTunnel/iTunnel.exe", "iTunnel/Launcher.exe", "Plink/plink.exe", "Plink/iConnect.exe", "WinSCP/winscp.exe", "Putty/putty.exe"}
-            Dim file = Path.Combine(Application.StartupPath, tool)
-            Directory.CreateDirectory(Path.GetDirectoryName(file))
-            IO.File.Delete(file)
+            Dim script = Path.Combine(Application.StartupPath, tool)
+            Directory.CreateDirectory(Path.GetDirectoryName(script))
+            File.Delete(script)
             If tool <> missing Then
-                IO.File.WriteAllText(file, "#!/bin/sh" & vbLf & "echo ""$(basename ""$0"") $*"" >> '" & Record & "'" & vbLf)
-                Process.Start("chmod", "+x """ & file & """").WaitForExit()
+                File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$(basename ""$0"") $*"" >> '" & Record & "'" & vbLf)
+                Process.Start("chmod", "+x """ & script & """").WaitForExit()
             End If
         Next
     End Sub
