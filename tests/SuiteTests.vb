@@ -24,10 +24,14 @@ Public Class SuiteTests
         control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Clicks the button; returns the caption of the message box that it shows, if any, once closed.</summary>
-    Private Shared Function ClickAndCloseBox(form As Suite, button As String) As String
+    ''' <summary>
+    ''' Lays out the tools but the missing one and clicks the button on a new Suite; returns the caption
+    ''' of the message box that the click shows, if any, once closed.
+    ''' </summary>
+    Private Shared Function ClickWithToolsBut(missing As String, button As String) As String
+        LayOutToolsBut(missing)
         Dim caption As String = Nothing
-        Using timer As New Timer With {.Interval = 300}
+        Using form As New Suite(), timer As New Timer With {.Interval = 300}
             AddHandler timer.Tick, Sub()
                                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToList()
                                            caption = box.Text
@@ -115,10 +119,7 @@ Public Class SuiteTests
     <InlineData("imgwin", "winscp.exe")>
     <InlineData("imgputty", "putty.exe")>
     Public Sub ToolButton_StartsItsTools(button As String, expected As String)
-        LayOutToolsBut("")
-        Using form As New Suite()
-            Assert.Null(ClickAndCloseBox(form, button))
-        End Using
+        Assert.Null(ClickWithToolsBut("", button))
         Dim wanted = expected.Split("|"c).OrderBy(Function(l) l).ToArray()
         Dim started As String() = {}
         Dim deadline = Now.AddSeconds(10)
@@ -134,10 +135,7 @@ Public Class SuiteTests
     <InlineData("imgwin", "WinSCP/winscp.exe")>
     <InlineData("imgputty", "Putty/putty.exe")>
     Public Sub MissingToolFile_ShowsTheErrorBox_AndStartsNothing(button As String, missing As String)
-        LayOutToolsBut(missing)
-        Using form As New Suite()
-            Assert.Equal("Errore!", ClickAndCloseBox(form, button))
-        End Using
+        Assert.Equal("Errore!", ClickWithToolsBut(missing, button))
         Threading.Thread.Sleep(500)
         Assert.False(File.Exists(Record))
     End Sub
