@@ -10,15 +10,14 @@ Public Class Suite
     Dim apppath As String
 
     ''' <summary>
-    ''' Runs on MouseEnter despite its name; the matching MouseUp handler runs on MouseLeave and
-    ''' restores the normal image.
+    ''' Shows the "_p" image under the pointer; the matching MouseLeave handler restores the normal image.
     ''' </summary>
-    Private Sub imgclose_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseEnter
+    Private Sub imgclose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseEnter
         apppath = Application.StartupPath
         imgclose.ImageLocation = apppath & "\data\img\close_p.png"
     End Sub
 
-    Private Sub imgclose_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseLeave
+    Private Sub imgclose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseLeave
         apppath = Application.StartupPath
         imgclose.ImageLocation = apppath & "\data\img\close.png"
     End Sub
@@ -28,12 +27,12 @@ Public Class Suite
         Application.Exit()
     End Sub
 
-    Private Sub imghelp_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseEnter
+    Private Sub imghelp_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseEnter
         apppath = Application.StartupPath
         imghelp.ImageLocation = apppath & "\data\img\help_p.png"
     End Sub
 
-    Private Sub imghelp_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseLeave
+    Private Sub imghelp_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseLeave
         apppath = Application.StartupPath
         imghelp.ImageLocation = apppath & "\data\img\help.png"
     End Sub
@@ -43,12 +42,12 @@ Public Class Suite
         Process.Start("http://www.tools-site.example")
     End Sub
 
-    Private Sub imgtunnel_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseEnter
+    Private Sub imgtunnel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseEnter
         apppath = Application.StartupPath
         imgtunnel.ImageLocation = apppath & "\data\img\itunnel_p.png"
     End Sub
 
-    Private Sub imgtunnel_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseLeave
+    Private Sub imgtunnel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseLeave
         apppath = Application.StartupPath
         imgtunnel.ImageLocation = apppath & "\data\img\itunnel.png"
     End Sub
@@ -93,12 +92,12 @@ Public Class Suite
         End If
     End Sub
 
-    Private Sub imgwin_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseEnter
+    Private Sub imgwin_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseEnter
         apppath = Application.StartupPath
         imgwin.ImageLocation = apppath & "\data\img\winscp_p.png"
     End Sub
 
-    Private Sub imgwin_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseLeave
+    Private Sub imgwin_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseLeave
         apppath = Application.StartupPath
         imgwin.ImageLocation = apppath & "\data\img\winscp.png"
     End Sub
@@ -123,12 +122,12 @@ Public Class Suite
         End If
     End Sub
 
-    Private Sub imgputty_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseEnter
+    Private Sub imgputty_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseEnter
         apppath = Application.StartupPath
         imgputty.ImageLocation = apppath & "\data\img\putty_p.png"
     End Sub
 
-    Private Sub imgputty_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseLeave
+    Private Sub imgputty_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseLeave
         apppath = Application.StartupPath
         imgputty.ImageLocation = apppath & "\data\img\putty.png"
     End Sub
