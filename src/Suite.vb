@@ -5,20 +5,18 @@
 Public Class Suite
 
     ''' <summary>
-    ''' Reset from Application.StartupPath in every hover handler, so it never holds a stale value.
+    ''' Folder of the running exe, where the hover images and the bundled tools lie.
     ''' </summary>
-    Dim apppath As String
+    ReadOnly apppath As String = Application.StartupPath
 
     ''' <summary>
     ''' Shows the "_p" image under the pointer; the matching MouseLeave handler restores the normal image.
     ''' </summary>
     Private Sub imgclose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseEnter
-        apppath = Application.StartupPath
         imgclose.ImageLocation = apppath & "\data\img\close_p.png"
     End Sub
 
     Private Sub imgclose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgclose.MouseLeave
-        apppath = Application.StartupPath
         imgclose.ImageLocation = apppath & "\data\img\close.png"
     End Sub
 
@@ -28,12 +26,10 @@ Public Class Suite
     End Sub
 
     Private Sub imghelp_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseEnter
-        apppath = Application.StartupPath
         imghelp.ImageLocation = apppath & "\data\img\help_p.png"
     End Sub
 
     Private Sub imghelp_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imghelp.MouseLeave
-        apppath = Application.StartupPath
         imghelp.ImageLocation = apppath & "\data\img\help.png"
     End Sub
 
@@ -43,19 +39,15 @@ Public Class Suite
     End Sub
 
     Private Sub imgtunnel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseEnter
-        apppath = Application.StartupPath
         imgtunnel.ImageLocation = apppath & "\data\img\itunnel_p.png"
     End Sub
 
     Private Sub imgtunnel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.MouseLeave
-        apppath = Application.StartupPath
         imgtunnel.ImageLocation = apppath & "\data\img\itunnel.png"
     End Sub
 
     Private Sub imgtunnel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.Click
         Dim as_localsshserver, as_localsocks, localsshserver, localsocks, itunnel_launcher, iconnect_launcher As String
-
-        Dim as_apppath = Application.StartupPath
 
         localsshserver = "\iTunnel\iTunnel.exe"
         localsocks = "\iTunnel\Launcher.exe"
@@ -63,11 +55,11 @@ Public Class Suite
         Dim plink_create_Localshhd_exe = "\Plink\plink.exe"
         Dim plink_create_Localshhd_connect_exe = "\Plink\iConnect.exe"
 
-        itunnel_launcher = as_apppath + localsshserver
-        iconnect_launcher = as_apppath + localsocks
+        itunnel_launcher = apppath + localsshserver
+        iconnect_launcher = apppath + localsocks
 
-        Dim plink_launcher = as_apppath + plink_create_Localshhd_exe
-        Dim plink_server_launcher = as_apppath + plink_create_Localshhd_connect_exe
+        Dim plink_launcher = apppath + plink_create_Localshhd_exe
+        Dim plink_server_launcher = apppath + plink_create_Localshhd_connect_exe
 
 
         ' Each argument string starts with a space because it is appended right after the quoted
@@ -93,22 +85,17 @@ Public Class Suite
     End Sub
 
     Private Sub imgwin_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseEnter
-        apppath = Application.StartupPath
         imgwin.ImageLocation = apppath & "\data\img\winscp_p.png"
     End Sub
 
     Private Sub imgwin_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.MouseLeave
-        apppath = Application.StartupPath
         imgwin.ImageLocation = apppath & "\data\img\winscp.png"
     End Sub
 
     Private Sub imgwin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.Click
-        ' This local hides the field of the same name within this handler.
-        Dim apppath As String
         Dim winsvpath As String
         Dim winsv_request As String
 
-        apppath = Application.StartupPath
         winsv_request = "\WinSCP\winscp.exe"
 
         winsvpath = apppath & winsv_request
@@ -123,22 +110,18 @@ Public Class Suite
     End Sub
 
     Private Sub imgputty_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseEnter
-        apppath = Application.StartupPath
         imgputty.ImageLocation = apppath & "\data\img\putty_p.png"
     End Sub
 
     Private Sub imgputty_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.MouseLeave
-        apppath = Application.StartupPath
         imgputty.ImageLocation = apppath & "\data\img\putty.png"
     End Sub
 
     Private Sub imgputty_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgputty.Click
 
-        Dim apppath As String
         Dim puttypath As String
         Dim putty_request As String
 
-        apppath = Application.StartupPath
         putty_request = "\Putty\putty.exe"
 
         puttypath = apppath & putty_request
