@@ -47,39 +47,39 @@ Public Class Suite
     End Sub
 
     Private Sub imgtunnel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgtunnel.Click
-        Dim as_localsshserver, as_localsocks, localsshserver, localsocks, itunnel_launcher, iconnect_launcher As String
+        Dim itunnel_args, plink_args, itunnel_request, launcher_request, itunnelpath, launcherpath As String
 
-        localsshserver = "\iTunnel\iTunnel.exe"
-        localsocks = "\iTunnel\Launcher.exe"
+        itunnel_request = "\iTunnel\iTunnel.exe"
+        launcher_request = "\iTunnel\Launcher.exe"
 
-        Dim plink_create_Localshhd_exe = "\Plink\plink.exe"
-        Dim plink_create_Localshhd_connect_exe = "\Plink\iConnect.exe"
+        Dim plink_request = "\Plink\plink.exe"
+        Dim iconnect_request = "\Plink\iConnect.exe"
 
-        itunnel_launcher = apppath + localsshserver
-        iconnect_launcher = apppath + localsocks
+        itunnelpath = apppath + itunnel_request
+        launcherpath = apppath + launcher_request
 
-        Dim plink_launcher = apppath + plink_create_Localshhd_exe
-        Dim plink_server_launcher = apppath + plink_create_Localshhd_connect_exe
+        Dim plinkpath = apppath + plink_request
+        Dim iconnectpath = apppath + iconnect_request
 
 
         ' Each argument string starts with a space because it is appended right after the quoted
         ' executable path.
-        as_localsshserver = " 22 22"
-        as_localsocks = " -N -D 1080 root@127.0.0.1"
+        itunnel_args = " 22 22"
+        plink_args = " -N -D 1080 root@127.0.0.1"
 
 
         ' Dir returns an empty string when the file is missing, so all four bundled files must
         ' exist or neither tool is started.
-        If Dir(itunnel_launcher, FileAttribute.Normal) = "" Or Dir(iconnect_launcher, FileAttribute.Normal) = "" Or Dir(plink_launcher, FileAttribute.Normal) = "" Or Dir(plink_server_launcher, FileAttribute.Normal) = "" Then
+        If Dir(itunnelpath, FileAttribute.Normal) = "" Or Dir(launcherpath, FileAttribute.Normal) = "" Or Dir(plinkpath, FileAttribute.Normal) = "" Or Dir(iconnectpath, FileAttribute.Normal) = "" Then
             ' The file doesn't exist
             MsgBox("File Necessari per Il Funzionamento di iPhone Tunnel non trovati! Reinstallare!", MsgBoxStyle.Critical, "Errore!")
         Else
             ' The file does exist
-            Shell("""" & itunnel_launcher & """" & as_localsshserver, AppWinStyle.Hide, True, 10)
+            Shell("""" & itunnelpath & """" & itunnel_args, AppWinStyle.Hide, True, 10)
             ' Shell waits at most 10 ms per call, so iTunnel starts first and plink is launched
             ' right after, not after iTunnel exits; plink then opens a SOCKS proxy on local port
             ' 1080 with no remote command (-N).
-            Shell("""" & plink_launcher & """" & as_localsocks, AppWinStyle.NormalFocus, True, 10)
+            Shell("""" & plinkpath & """" & plink_args, AppWinStyle.NormalFocus, True, 10)
 
         End If
     End Sub
@@ -93,19 +93,19 @@ Public Class Suite
     End Sub
 
     Private Sub imgwin_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imgwin.Click
-        Dim winsvpath As String
-        Dim winsv_request As String
+        Dim winscppath As String
+        Dim winscp_request As String
 
-        winsv_request = "\WinSCP\winscp.exe"
+        winscp_request = "\WinSCP\winscp.exe"
 
-        winsvpath = apppath & winsv_request
+        winscppath = apppath & winscp_request
 
-        If Dir(winsvpath, FileAttribute.Normal) = "" Then
+        If Dir(winscppath, FileAttribute.Normal) = "" Then
             ' The file doesn't exist
             MsgBox("File Necessari per Il Funzionamento di WinSCP non trovati! Reinstallare!", MsgBoxStyle.Critical, "Errore!")
         Else
             ' The file does exist
-            Process.Start(winsvpath)
+            Process.Start(winscppath)
         End If
     End Sub
 
